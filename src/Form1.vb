@@ -1266,7 +1266,7 @@ Public Class Form1
                 padocG.Dispose()
 
                 'save to given file name
-                mem.Save(dlg.FileName)
+                mem.Save(dlg.FileName, Imaging.ImageFormat.Bmp)
                 mem.Dispose()
 
             Catch
