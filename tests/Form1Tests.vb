@@ -36,6 +36,13 @@ Public Class Form1Tests
         Return False
     End Function
 
+    Private Shared Function OnScreen(ByVal Shown As Control) As Bitmap
+        Pump(200)
+        Dim Shot As New Bitmap(Shown.Width, Shown.Height)
+        Graphics.FromImage(Shot).CopyFromScreen(Shown.PointToScreen(Point.Empty), Point.Empty, Shown.Size)
+        Return Shot
+    End Function
+
     Private Function CopyChart() As Bitmap
         Chart.BtnClip.PerformClick()
         Return ClipboardImage()
@@ -73,9 +80,7 @@ Public Class Form1Tests
         Assert.Equal(Chart.Panel1.Height, Chart.Panel2.Top)
         Assert.Equal(32, Chart.Panel2.Height)
         ' The chart is drawn on screen: the spokes meet at the centre.
-        Pump(200)
-        Dim Screen As New Bitmap(Chart.Panel1.Width, Chart.Panel1.Height)
-        Graphics.FromImage(Screen).CopyFromScreen(Chart.Panel1.PointToScreen(Point.Empty), Point.Empty, Chart.Panel1.Size)
+        Dim Screen As Bitmap = OnScreen(Chart.Panel1)
         Assert.True(IsDark(Screen, At(0, 0)))
         Assert.True(IsDark(Screen, At(0, 4)))
 
@@ -161,6 +166,8 @@ Public Class Form1Tests
         Chart.RdbSol3.Checked = True
         Chart.RdbPt3.Checked = True
         Chart.RdbLev5.Checked = True
+        CallPrivate(Chart, "Panel2_MouseMove", Chart.Panel2, New MouseEventArgs(MouseButtons.None, 0, 5, 5, 0))
+        Assert.True(PumpUntil(Function() Not Chart.MyTimer.Enabled))
         TypeRating(Chart, 0, 1, "2")
         Assert.Equal("2", Cell(0, 1))
         TypeRating(Chart, 0, 1, "2.6")
@@ -174,6 +181,15 @@ Public Class Form1Tests
             TypeRating(Chart, 2, 1, Case_(0))
             Assert.Contains(Case_(1), Said)
             Assert.Equal("0", Cell(2, 1))
+        Next
+        ' The grid shows the 0 at once, just as it shows the 0 two cells along.
+        Dim Grid As Bitmap = OnScreen(Chart.DataGrid1)
+        Dim Checked As Rectangle = Chart.DataGrid1.GetCellBounds(2, 1)
+        Dim Other As Rectangle = Chart.DataGrid1.GetCellBounds(2, 3)
+        For x As Integer = 2 To Checked.Width - 3
+            For y As Integer = 2 To Checked.Height - 3
+                Assert.Equal(Grid.GetPixel(Other.X + x, Other.Y + y), Grid.GetPixel(Checked.X + x, Checked.Y + y))
+            Next
         Next
     End Sub
 
@@ -389,10 +405,7 @@ Public Class Form1Tests
         End Using
         IO.File.Delete(Target)
         ' The chart on screen is drawn again afterwards.
-        Pump(200)
-        Dim Screen As New Bitmap(Chart.Panel1.Width, Chart.Panel1.Height)
-        Graphics.FromImage(Screen).CopyFromScreen(Chart.Panel1.PointToScreen(Point.Empty), Point.Empty, Chart.Panel1.Size)
-        Assert.True(IsDark(Screen, At(0, 4.5)))
+        Assert.True(IsDark(OnScreen(Chart.Panel1), At(0, 4.5)))
     End Sub
 
     <Fact>
