@@ -1276,6 +1276,9 @@ Public Class Form1
             Finally
                 dlg.Dispose()
                 dlg = Nothing
+                ' The area the dialog covered is repainted now, so that it does not wipe the chart
+                ' drawn below.
+                Application.DoEvents()
 
                 'First update the Panel1 grahpics object
                 'Load the grahpics object into the memory bitmap

@@ -404,8 +404,10 @@ Public Class Form1Tests
             Assert.True(IsDark(Saved, At(0, 4.5)))
         End Using
         IO.File.Delete(Target)
-        ' The chart on screen is drawn again afterwards.
-        Assert.True(IsDark(OnScreen(Chart.Panel1), At(0, 4.5)))
+        ' The chart on screen is drawn again afterwards, where the dialog stood too.
+        Dim Screen As Bitmap = OnScreen(Chart.Panel1)
+        Assert.True(IsDark(Screen, At(0, 0)))
+        Assert.True(IsDark(Screen, At(0, 4.5)))
     End Sub
 
     <Fact>
