@@ -57,6 +57,16 @@ Public Class Form1Tests
         Chart.RdbLev5.Checked = True
     End Sub
 
+    ' Types each value into Box and checks that the code's message shows and the box is cleared.
+    Private Shared Sub RejectsTyped(ByVal Box As TextBox, ByVal Message As String, ByVal ParamArray Typed() As String)
+        For Each Value As String In Typed
+            Dim Said As List(Of String) = NextMessage()
+            Box.Text = Value
+            Assert.Contains(Message, Said)
+            Assert.Equal("", Box.Text)
+        Next
+    End Sub
+
     <Fact>
     Public Sub StartShowsTheWindowWithBothStripImages()
         Assert.True(Chart.Visible)
@@ -104,12 +114,7 @@ Public Class Form1Tests
         Assert.Equal(5, Rows())
         Assert.Equal(5, WebFormat.Count)
 
-        For Each Typed As String In New String() {"abc", "0"}
-            Dim Said As List(Of String) = NextMessage()
-            Chart.TxtSolUser.Text = Typed
-            Assert.Contains("Only whole numbers greater than 0 should be entered in this box", Said)
-            Assert.Equal("", Chart.TxtSolUser.Text)
-        Next
+        RejectsTyped(Chart.TxtSolUser, "Only whole numbers greater than 0 should be entered in this box", "abc", "0")
         Assert.Equal(5, Rows())
     End Sub
 
@@ -129,12 +134,7 @@ Public Class Form1Tests
         Assert.Equal("Criteria 7", Chart.DataGrid1.TableStyles(0).GridColumnStyles(7).HeaderText)
         Assert.Equal("0", Cell(2, 7))
 
-        For Each Typed As String In New String() {"-1", "x"}
-            Dim Said As List(Of String) = NextMessage()
-            Chart.TxtPointsUser.Text = Typed
-            Assert.Contains("Only whole numbers greater than 2 should be entered in this box", Said)
-            Assert.Equal("", Chart.TxtPointsUser.Text)
-        Next
+        RejectsTyped(Chart.TxtPointsUser, "Only whole numbers greater than 2 should be entered in this box", "-1", "x")
     End Sub
 
     <Fact>
@@ -155,10 +155,7 @@ Public Class Form1Tests
         TypeRating(Chart, 0, 1, "5")
         Assert.Equal("5", Cell(0, 1))
 
-        Said = NextMessage()
-        Chart.txtLevelUser.Text = "0"
-        Assert.Contains("Only whole numbers greater than 1 should be entered in this box", Said)
-        Assert.Equal("", Chart.txtLevelUser.Text)
+        RejectsTyped(Chart.txtLevelUser, "Only whole numbers greater than 1 should be entered in this box", "0")
     End Sub
 
     <Fact>
