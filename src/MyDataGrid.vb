@@ -23,4 +23,12 @@ Public Class MyDataGrid
         Invalidate()
     End Sub
 
+    ''' <summary>
+    ''' Mono's DataGrid uses its list manager on leaving, and that is Nothing until a data source
+    ''' is set, so the grid leaves through the base class only while one is set.
+    ''' </summary>
+    Protected Overrides Sub OnLeave(ByVal e As System.EventArgs)
+        If Not DataSource Is Nothing Then MyBase.OnLeave(e)
+    End Sub
+
 End Class

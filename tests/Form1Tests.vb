@@ -119,6 +119,14 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub LeavingTheGridBeforeAnyTableIsBuiltKeepsTheProgramRunning()
+        Chart.ActiveControl = Chart.DataGrid1
+        Chart.ActiveControl = Chart.RdbSol3
+        Chart.RdbSol3.Checked = True
+        Assert.Equal(3, Rows())
+    End Sub
+
+    <Fact>
     Public Sub PointButtonsAndTypedCountBuildOneColumnPerCriterionThenFormat()
         Chart.RdbSol3.Checked = True
         Chart.RdbPt5.Checked = True
