@@ -148,7 +148,9 @@ Public Class Form1
                 Precise = GWF.MeasureString(SolutionCapt.SolName, Label1.Font)
                 ' The colour swatch is a square one text height wide. The name starts 4/3 of that
                 ' height to the right, e.g. 24 px for a height of 18.
-                e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(SolutionCapt.SolDisplayColor)), New RectangleF(SolutionCapt.Pt_SolCaptions.X, SolutionCapt.Pt_SolCaptions.Y, Precise.Height, Precise.Height))
+                Dim SolBrush3 As New SolidBrush(Color.FromArgb(SolutionCapt.SolDisplayColor))
+                e.Graphics.FillRectangle(SolBrush3, New RectangleF(SolutionCapt.Pt_SolCaptions.X, SolutionCapt.Pt_SolCaptions.Y, Precise.Height, Precise.Height))
+                SolBrush3.Dispose()
                 e.Graphics.DrawString("= " + SolutionCapt.SolName, Label1.Font, SolBrush4, SolutionCapt.Pt_SolCaptions.X + (Precise.Height + (Precise.Height / 3)), SolutionCapt.Pt_SolCaptions.Y)
 
             Next
@@ -489,6 +491,12 @@ Public Class Form1
         DC5.ColumnName = "Edit"
         SolutionDataTable.Columns.Add(DC5)
 
+        ' The last table's Format column stops listening to the grid.
+        If DataGrid1.TableStyles.Count > 0 Then
+            DB1 = DataGrid1.TableStyles(0).GridColumnStyles("Edit")
+            RemoveHandler DataGrid1.MouseDown, AddressOf DB1.HandleMouseDown
+            RemoveHandler DataGrid1.MouseUp, AddressOf DB1.HandleMouseUp
+        End If
         ' The index passed here must match the check in HandleCellButtonClick.
         DB1 = New DataGridButton.DataGridButtonColumn(NoOfPoints + 1)
         With DB1
@@ -527,7 +535,9 @@ Public Class Form1
         TblStyle = Nothing
 
         'Bind datagrids to datasource
-
+        ' The new table starts at its first cell, so no cell of the old table is checked later.
+        OldRow = 0
+        OldCol = 0
         DataGrid1.DataSource = SolutionDataTable
 
 
@@ -947,7 +957,7 @@ Public Class Form1
 
         ' hti.Column is the index into GridColumnStyles, and criterion k sits at index k. The name
         ' column is recognised by its header text, ignoring case.
-        If hti.Type = DataGrid.HitTestType.ColumnHeader And StrComp(DataGrid1.TableStyles(0).GridColumnStyles(hti.Column).HeaderText, "Solution compared", CompareMethod.Text) <> 0 Then
+        If hti.Type = DataGrid.HitTestType.ColumnHeader AndAlso StrComp(DataGrid1.TableStyles(0).GridColumnStyles(hti.Column).HeaderText, "Solution compared", CompareMethod.Text) <> 0 Then
 
             'Code which requests a column title and resets its header to that title
 

@@ -196,6 +196,10 @@ Public Class Form1Tests
                 Assert.Equal(Grid.GetPixel(Other.X + x, Other.Y + y), Grid.GetPixel(Checked.X + x, Checked.Y + y))
             Next
         Next
+        ' The cell left last in the larger table is not checked once a smaller table is built.
+        Chart.RdbSol1.Checked = True
+        TypeRating(Chart, 0, 1, "2")
+        Assert.Equal("2", Cell(0, 1))
     End Sub
 
     <Fact>
@@ -221,6 +225,11 @@ Public Class Form1Tests
                    Find(Of TextBox)(Box, Nothing).Text = ""
                    Find(Of Button)(Box, "OK").PerformClick()
                End Sub)
+        CallPrivate(Chart, "DataGrid1_DbClick", Chart.DataGrid1, EventArgs.Empty)
+        Assert.Equal("Criteria 2", Chart.DataGrid1.TableStyles(0).GridColumnStyles(2).HeaderText)
+
+        ' A double-click on the grid's caption renames nothing.
+        Cursor.Position = Chart.DataGrid1.PointToScreen(New Point(Header.X + Header.Width \ 2, 6))
         CallPrivate(Chart, "DataGrid1_DbClick", Chart.DataGrid1, EventArgs.Empty)
         Assert.Equal("Criteria 2", Chart.DataGrid1.TableStyles(0).GridColumnStyles(2).HeaderText)
     End Sub
