@@ -176,7 +176,7 @@ Public Class Form1
     ''' The form's size limits keep the width fixed at 736 and the height between 704 and 736. This
     ''' only rebuilds the web and does not repaint it.
     ''' </summary>
-    Private Sub Form1_Change(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
+    Private Sub Form1_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
 
         'On resizing of the form recalculate the workspace midpoints 
         If NoOfPoints > 2 And int_NoOfLevels > 2 Then
@@ -354,7 +354,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub Pict3_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox2.MouseMove
+    Private Sub PB2_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox2.MouseMove
         If Panel3.Top > -83 Then
             MyTimer2.Start()
             bol_Grow2 = True
@@ -810,7 +810,7 @@ Public Class Form1
         End If
     End Sub
 
-    Private Sub txtLevelUser_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RdbLevUser.CheckedChanged
+    Private Sub RdbLevUser_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RdbLevUser.CheckedChanged
         If RdbLevUser.Checked Then
             txtLevelUser.Enabled = True
             txtLevelUser.Focus()
