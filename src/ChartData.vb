@@ -33,7 +33,7 @@ Public Module ChartData
     ''' <summary>
     ''' True while a SolutionFormat window is open.
     ''' </summary>
-    Public DoubleCLickNo As Boolean = False
+    Public DoubleClickNo As Boolean = False
 
     ' Neighbouring solutions get different colours; half transparent so overlapping areas stay visible.
     Private ReadOnly DefaultColours() As Color = {Color.Red, Color.Blue, Color.Green, Color.Orange, _

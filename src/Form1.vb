@@ -557,19 +557,19 @@ Public Class Form1
         ' The Format button column sits at index NoOfPoints + 1, after the name column and one
         ' column per criterion; clicks in any other column are ignored.
         If NoOfPoints + 1 = e.ColIndex Then
-            If NoOfPoints > 0 And DoubleCLickNo = False Then
+            If NoOfPoints > 0 And DoubleClickNo = False Then
 
                 'Code which loads the solution format form when grid edit button is clicked
 
-                Dim NewPoint As New SolutionFormat
-                With NewPoint
+                Dim FormatWindow As New SolutionFormat
+                With FormatWindow
                     .MdiParent = Me.MdiParent
                     .AutoScale = False
                     .Anchor = AnchorStyles.None
                     int_Format = e.RowIndex
-                    ' While DoubleCLickNo is True, further Format clicks open no second
+                    ' While DoubleClickNo is True, further Format clicks open no second
                     ' SolutionFormat.
-                    DoubleCLickNo = True
+                    DoubleClickNo = True
                     .Show()
                 End With
             End If
@@ -613,22 +613,22 @@ Public Class Form1
 
     Private Sub ValidateOld()
         Dim str As String
-        Dim FloatVal As Integer
-        ' FloatVal is an Integer, so the Single from CSng is rounded, e.g. "2.6" becomes 3. The
+        Dim Rating As Integer
+        ' Rating is an Integer, so the Single from CSng is rounded, e.g. "2.6" becomes 3. The
         ' rounded whole number is written back, because ObtainDataGridValues uses it as a MainWeb
         ' level index.
         str = DataGrid1.Item(OldRow, OldCol)
         Try
             If Len(str) > 0 Then
-                FloatVal = CSng(str)
+                Rating = CSng(str)
                 ' The upper limit is int_NoOfLevels - 1, the highest level index a rating may use.
                 ' Empty, negative, too large or non-numeric entries all become "0".
-                If FloatVal <= (int_NoOfLevels - 1) Then
-                    If FloatVal < 0 Then
+                If Rating <= (int_NoOfLevels - 1) Then
+                    If Rating < 0 Then
                         MsgBox("The value must not be negative", MsgBoxStyle.Critical)
                         DataGrid1.Item(OldRow, OldCol) = "0"
                     Else
-                        DataGrid1.Item(OldRow, OldCol) = FloatVal
+                        DataGrid1.Item(OldRow, OldCol) = Rating
                     End If
                 Else
                     MsgBox("The value must be less than or equal to the maximum number of levels in diagram", MsgBoxStyle.Critical)
@@ -981,7 +981,7 @@ Public Class Form1
 
 #Region " Approximation of points on web to Datagrid values "
     Private Sub ObtainDataGridValues()
-        Dim PtX As Integer
+        Dim Rating As Integer
         Dim Column As Integer
         Dim FormatCount As Integer
         Dim GraphPoint As New Point
@@ -994,8 +994,8 @@ Public Class Form1
 
                 ' A rating of 0 is plotted at MidPoint. Any other rating n is plotted at ring n of
                 ' that criterion's spoke.
-                PtX = SolutionDataTable.Rows.Item(FormatCount).Item(Column + 1)
-                If PtX = 0 Then
+                Rating = SolutionDataTable.Rows.Item(FormatCount).Item(Column + 1)
+                If Rating = 0 Then
                     'The point is zero
                     'Thus plot in default central position
                     GraphPoint.X = MidPoint.X
@@ -1003,8 +1003,8 @@ Public Class Form1
 
                 Else
                     'The point is a number
-                    GraphPoint.X = MainWeb(PtX, Column, 0)
-                    GraphPoint.Y = MainWeb(PtX, Column, 1)
+                    GraphPoint.X = MainWeb(Rating, Column, 0)
+                    GraphPoint.Y = MainWeb(Rating, Column, 1)
 
                 End If
                 ReDim Preserve PointArr(Column)

@@ -44,7 +44,7 @@ Public Class SolutionFormat
     Private Sub SolutionFormat_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
 
         'Let the next Format click open a window again
-        DoubleCLickNo = False
+        DoubleClickNo = False
 
     End Sub
 

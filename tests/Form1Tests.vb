@@ -293,14 +293,14 @@ Public Class Form1Tests
         ChooseColour(FormatWindows()(0), Color.FromArgb(10, 200, 30))
         FormatWindows()(0).BtnCancel.PerformClick()
         Assert.Equal(Before.ToArgb(), CType(WebFormat(1), SolutionOptions).SolDisplayColor)
-        Assert.False(DoubleCLickNo)
+        Assert.False(DoubleClickNo)
 
         ClickFormat(1)
         ChooseColour(FormatWindows()(0), Color.FromArgb(10, 200, 30))
         FormatWindows()(0).BtnOK.PerformClick()
         Dim After As Integer = CType(WebFormat(1), SolutionOptions).SolDisplayColor
         Assert.Equal(Color.FromArgb(Before.A, 10, 200, 30).ToArgb(), After)
-        Assert.False(DoubleCLickNo)
+        Assert.False(DoubleClickNo)
         Assert.Empty(FormatWindows())
 
         SlideUpAndDown(Chart)
