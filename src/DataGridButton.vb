@@ -98,10 +98,4 @@ Namespace DataGridButton
 
     End Class
 
-    ''' <summary>
-    ''' Declared by Form1 but never used.
-    ''' </summary>
-    Public Class DataGridTextButtonColumn
-    End Class
-
 End Namespace

@@ -266,8 +266,8 @@ Public Class Form1
                                 ' non-whole value.
                                 Dim RowCount As Single = int_NoOfSolutions / 3
                                 Dim int_Deduction As Integer
-                                If RowCount <> [Int](RowCount) Then
-                                    RowCount = [Int](RowCount + 1)
+                                If RowCount <> Int(RowCount) Then
+                                    RowCount = Int(RowCount + 1)
                                 End If
                                 ' Each caption row takes two text heights, plus one more. For 2
                                 ' rows with a text height of 18 this gives 5 * 18 = 90 px reserved
@@ -280,8 +280,8 @@ Public Class Form1
                                 Dim RowCount As Single = int_NoOfSolutions / 3
                                 Dim int_Deduction As Integer
 
-                                If RowCount <> [Int](RowCount) Then
-                                    RowCount = [Int](RowCount + 1)
+                                If RowCount <> Int(RowCount) Then
+                                    RowCount = Int(RowCount + 1)
                                 End If
 
                                 int_Deduction = ((RowCount * 2) + 1) * Precise.Height
@@ -425,7 +425,6 @@ Public Class Form1
         Dim DC As New DataGridTextBoxColumn
         Dim DC2 As New DataColumn
         Dim DB1 As DataGridButton.DataGridButtonColumn = Nothing
-        Dim DC3 As DataGridButton.DataGridTextButtonColumn = Nothing
         Dim i As Integer
         Dim j As Integer
         Dim k As Integer
@@ -1134,8 +1133,7 @@ Public Class Form1
         For solutionnameloop = 0 To int_NoOfSolutions - 1
             Dim sizeName As SizeF = GWF.MeasureString(WebFormat(solutionnameloop).SolName, Label1.Font)
             If sizeName.Width > LongestLength Then
-                Dim longestSize As SizeF = GWF.MeasureString(WebFormat(solutionnameloop).SolName, Label1.Font)
-                LongestLength = longestSize.Width
+                LongestLength = sizeName.Width
             End If
 
         Next
@@ -1151,14 +1149,14 @@ Public Class Form1
                     ' The "Environmental load test" measurement is used only for its text height,
                     ' and in the side layouts for its width.
                     Dim RowCount As Single = int_NoOfSolutions / 3
-                    If RowCount <> [Int](RowCount) Then
-                        RowCount = [Int](RowCount + 1)
+                    If RowCount <> Int(RowCount) Then
+                        RowCount = Int(RowCount + 1)
                     End If
                     totalheight = ((RowCount * 2) + 1) * precise.Height
                     totalwidth = Me.Width - (precise.Height * 2)
                     Dim Row As Single = (solutionnametest + 1) / 3
-                    If Row <> [Int](Row) Then
-                        Row = [Int](Row + 1)
+                    If Row <> Int(Row) Then
+                        Row = Int(Row + 1)
                     End If
 
                     ' Captions sit at quarter points across the width, three per row, each shifted
@@ -1172,8 +1170,8 @@ Public Class Form1
                 Case 1
 
                     Dim RowCount As Single = int_NoOfSolutions / 3
-                    If RowCount <> [Int](RowCount) Then
-                        RowCount = [Int](RowCount + 1)
+                    If RowCount <> Int(RowCount) Then
+                        RowCount = Int(RowCount + 1)
                     End If
 
 
